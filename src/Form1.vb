@@ -12,6 +12,27 @@ Public Class Form1
     End Sub
 
 #Region "ウィンドウサイズの変更・移動"
+    Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        'ボタン１が押される時
+        If (e.Button And System.Windows.Forms.MouseButtons.Left) = System.Windows.Forms.MouseButtons.Left Then
+            '押された位置を覚えておく
+            mousePoint = New Point(e.X, e.Y)
+            Label1.Visible = True
+            Label2.Visible = True
+        End If
+    End Sub
+
+    Private Sub PictureBox4_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        'ボタン１が押される時
+        If (e.Button And System.Windows.Forms.MouseButtons.Left) = System.Windows.Forms.MouseButtons.Left Then
+            '押された位置と現在のサイズを覚えておく
+            mousePoint = New Point(e.X, e.Y)
+            ruleSize = Me.Width
+            ruleSizeH = Me.Height
+            Form4.Show()
+        End If
+    End Sub
+
 
     Private Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove, Me.MouseMove
         'ボタン１が押される時
@@ -163,16 +184,17 @@ Public Class Form1
 #End Region
 #Region "フォーム最小化"
     Private Sub PictureBox3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
-        Me.WindowState = FormWindowState.Minimized
         ' The form is borderless and kept out of the taskbar, so the taskbar button is the only
-        ' way back once it is minimized.
+        ' way back once it is minimized. It is turned on first: that recreates the window, which
+        ' would undo a minimize made before it.
         Me.ShowInTaskbar = True
+        Me.WindowState = FormWindowState.Minimized
     End Sub
 #End Region
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        ' The size limits keep any normal size at 520 or more (400 + 120 either way), so only the
-        ' much smaller minimized size keeps the taskbar button shown.
-        If Me.Width + Me.Height > 200 Then
+        ' Only a minimized ruler keeps the taskbar button shown. The state is asked, not the size,
+        ' since a minimized window need not be smaller than the 400..2000 x 120 limits.
+        If Me.WindowState <> FormWindowState.Minimized Then
             Me.ShowInTaskbar = False
         End If
     End Sub
@@ -349,6 +371,11 @@ Public Class Form1
             Case Else
                 newform.PictureBox1.Image = My.Resources.ruler30
         End Select
+        '目盛りの状態とメニューのチェックも渡す（回転して戻したときも同じ目盛りになる）
+        newform.TextBox1.Text = TextBox1.Text
+        newform.CmToolStripMenuItem.Checked = CmToolStripMenuItem.Checked
+        newform.CmToolStripMenuItem1.Checked = CmToolStripMenuItem1.Checked
+        newform.CmToolStripMenuItem2.Checked = CmToolStripMenuItem2.Checked
 
         'フォームカウントを次にずらす
         TextBox4.Text = rulerCount + 1

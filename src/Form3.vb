@@ -12,6 +12,25 @@ Public Class Form3
         AddHandler PictureBox4.MouseDown, AddressOf PictureBox4_MouseDown
     End Sub
 
+    Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If (e.Button And System.Windows.Forms.MouseButtons.Left) = System.Windows.Forms.MouseButtons.Left Then
+            ' PictureBox1_MouseMove moves the form by the distance from this point.
+            Me.mousePoint = New System.Drawing.Point(e.X, e.Y)
+            Label3.Visible = True
+            Label2.Visible = True
+        End If
+    End Sub
+
+    Private Sub PictureBox4_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If (e.Button And System.Windows.Forms.MouseButtons.Left) = System.Windows.Forms.MouseButtons.Left Then
+            ' PictureBox4_MouseMove adds the drag distance to the size kept here.
+            Me.mousePoint = New System.Drawing.Point(e.X, e.Y)
+            ruleSize = Me.Width
+            ruleSizeH = Me.Height
+            Form4.Show()
+        End If
+    End Sub
+
     Private Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove, Me.MouseMove
         ' The bitwise test still moves the form when other buttons are held together with the left
         ' button.
@@ -171,13 +190,15 @@ Public Class Form3
     End Sub
 
     Private Sub PictureBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
-        Me.WindowState = System.Windows.Forms.FormWindowState.Minimized
+        ' The taskbar entry comes first: turning it on recreates the window, which would undo a
+        ' minimize made before it.
         Me.ShowInTaskbar = True
+        Me.WindowState = System.Windows.Forms.FormWindowState.Minimized
     End Sub
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        ' A minimized window is small enough to fail this test, so the taskbar entry from
-        ' PictureBox3 stays until the ruler is restored.
-        If Me.Width + Me.Height > 200 Then
+        ' Only a minimized ruler keeps the taskbar entry from PictureBox3; it goes when the ruler
+        ' is restored.
+        If Me.WindowState <> System.Windows.Forms.FormWindowState.Minimized Then
             Me.ShowInTaskbar = False
         End If
 
