@@ -186,14 +186,14 @@ Public Class Form1
     Private Sub PictureBox3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
         ' The form is borderless and kept out of the taskbar, so the taskbar button is the only
         ' way back once it is minimized. It is turned on first: that recreates the window, which
-        ' would undo a minimize made before it.
+        ' under Mono undoes a minimize made before it.
         Me.ShowInTaskbar = True
         Me.WindowState = FormWindowState.Minimized
     End Sub
 #End Region
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        ' Only a minimized ruler keeps the taskbar button shown. The state is asked, not the size,
-        ' since a minimized window need not be smaller than the 400..2000 x 120 limits.
+        ' Only a minimized ruler keeps the taskbar button shown. The state is asked, not the size:
+        ' under Mono a minimized window keeps its normal size.
         If Me.WindowState <> FormWindowState.Minimized Then
             Me.ShowInTaskbar = False
         End If

@@ -190,8 +190,8 @@ Public Class Form3
     End Sub
 
     Private Sub PictureBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
-        ' The taskbar entry comes first: turning it on recreates the window, which would undo a
-        ' minimize made before it.
+        ' The taskbar entry comes first: turning it on recreates the window, which under Mono
+        ' undoes a minimize made before it.
         Me.ShowInTaskbar = True
         Me.WindowState = System.Windows.Forms.FormWindowState.Minimized
     End Sub
