@@ -2,6 +2,7 @@ Public Class Form1
     Dim mousePoint As Point
     Dim ruleSize As Long '横幅【幅】拡張によるピクセル数
     Dim ruleSizeH As Long '横高さ【高さ】拡張によりピクセル数
+    Dim loaded As Boolean
 
     Public Sub New()
         InitializeComponent()
@@ -171,6 +172,10 @@ Public Class Form1
     End Sub
 #Region "フォームロード"
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Under Mono, Load comes again each time the window is recreated (a change of ShowInTaskbar
+        ' does that); the ruler is set up only the first time, as on .NET.
+        If loaded Then Exit Sub
+        loaded = True
         Call SIZE_YOKO()
 
         ToolTip1.SetToolTip(PictureBox1, "移動")

@@ -2,6 +2,7 @@ Public Class Form3
     Dim mousePoint As System.Drawing.Point
     Dim ruleSize As Long
     Dim ruleSizeH As Long
+    Dim loaded As Boolean
 
     Public Sub New()
         InitializeComponent()
@@ -173,11 +174,14 @@ Public Class Form3
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Under Mono, Load comes again each time the window is recreated (a change of ShowInTaskbar
+        ' does that); the ruler is set up only the first time, as on .NET.
+        If loaded Then Exit Sub
+        loaded = True
 
-        SIZE_YOKO()
-        ' Form1's length is only stored here. It takes effect the next time SIZE_YOKO or SIZE_TATE
-        ' reads TextBox3.
+        ' Form1's length is copied in first, so that SIZE_YOKO lays the ruler out at it.
         TextBox3.Text = Form1.TextBox3.Text
+        SIZE_YOKO()
 
         ToolTip1.SetToolTip(PictureBox1, "移動")
         ToolTip1.SetToolTip(PictureBox2, "回転")

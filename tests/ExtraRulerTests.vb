@@ -31,6 +31,22 @@ Public Class ExtraRulerTests
     End Sub
 
     <Fact>
+    Public Sub ExtraRulerIsLaidOutAtTheMainLengthWhenItLoads()
+        Ui.Run(Sub()
+                   Dim ruler = Forms.Form1
+                   ruler.Show()
+                   Raise(ruler.PictureBox4, "MouseDown", Mouse(Left, 10, 10))
+                   Raise(ruler.PictureBox4, "MouseMove", Mouse(Left, 110, 10))
+                   Raise(ruler.PictureBox4, "MouseUp", Mouse(Left, 110, 10))
+                   ' As the main ruler's menu does: the new ruler loads when it is shown.
+                   Dim extra As New Global.pcr1.Form3
+                   extra.Show()
+                   Assert.Equal({1000, 1000}, {extra.Width, extra.PictureBox1.Width})
+                   Assert.Equal("1000", extra.TextBox3.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ASixthRulerIsRefusedWithAMessage()
         Ui.Run(Sub()
                    Dim ruler = Forms.Form1

@@ -67,6 +67,7 @@ Public Class RulerTests
         Ui.Run(Sub()
                    Dim ruler = Forms.Form1
                    ruler.Show()
+                   Raise(ruler.PictureBox2, "Click")
                    Raise(ruler.PictureBox3, "Click")
                    Settle(Function() ruler.WindowState = FormWindowState.Minimized)
                    Assert.Equal(FormWindowState.Minimized, ruler.WindowState)
@@ -74,6 +75,8 @@ Public Class RulerTests
                    ruler.WindowState = FormWindowState.Normal
                    Settle(Function() ruler.WindowState = FormWindowState.Normal AndAlso Not ruler.ShowInTaskbar)
                    Assert.False(ruler.ShowInTaskbar)
+                   ' A turned ruler stays turned through it.
+                   Assert.Equal(New Size(120, 900), ruler.Size)
                End Sub)
     End Sub
 
