@@ -12,9 +12,7 @@ Public Class ExtraRulerTests
                    Dim ruler = Forms.Form1
                    ruler.Show()
                    ruler.CmToolStripMenuItem.PerformClick()
-                   Raise(ruler.PictureBox4, "MouseDown", Mouse(Left, 10, 10))
-                   Raise(ruler.PictureBox4, "MouseMove", Mouse(Left, 110, 10))
-                   Raise(ruler.PictureBox4, "MouseUp", Mouse(Left, 110, 10))
+                   Drag(ruler.PictureBox4, 110, 10)
                    ruler.新しいルーラーNToolStripMenuItem.PerformClick()
                    Dim extra = ExtraRulers().Single()
                    Assert.Equal({"PCR1-2", "2"}, {extra.Text, extra.Label1.Text})
@@ -35,9 +33,7 @@ Public Class ExtraRulerTests
         Ui.Run(Sub()
                    Dim ruler = Forms.Form1
                    ruler.Show()
-                   Raise(ruler.PictureBox4, "MouseDown", Mouse(Left, 10, 10))
-                   Raise(ruler.PictureBox4, "MouseMove", Mouse(Left, 110, 10))
-                   Raise(ruler.PictureBox4, "MouseUp", Mouse(Left, 110, 10))
+                   Drag(ruler.PictureBox4, 110, 10)
                    ' As the main ruler's menu does: the new ruler loads when it is shown.
                    Dim extra As New Global.pcr1.Form3
                    extra.Show()
@@ -102,9 +98,7 @@ Public Class ExtraRulerTests
                    Assert.Equal(New Size(120, 1000), extra.Size)
                    extra.CmToolStripMenuItem2.PerformClick()
                    Assert.Equal(New Size(50, 1260), extra.PictureBox1.Image.Size)
-                   Raise(extra.PictureBox4, "MouseDown", Mouse(Left, 10, 10))
-                   Raise(extra.PictureBox4, "MouseMove", Mouse(Left, 10, -40))
-                   Raise(extra.PictureBox4, "MouseUp", Mouse(Left, 10, -40))
+                   Drag(extra.PictureBox4, 10, -40)
                    Raise(extra.PictureBox2, "Click")
                    Assert.Equal(New Size(950, 120), extra.Size)
                    Assert.Equal(New Size(1260, 50), extra.PictureBox1.Image.Size)

@@ -96,9 +96,7 @@ Public Class RulerTests
                    ' The length is kept through rotation, and a vertical drag changes it too.
                    Raise(ruler.PictureBox2, "Click")
                    Assert.Equal(New Size(120, 950), ruler.Size)
-                   Raise(ruler.PictureBox4, "MouseDown", Mouse(Left, 10, 10))
-                   Raise(ruler.PictureBox4, "MouseMove", Mouse(Left, 10, -90))
-                   Raise(ruler.PictureBox4, "MouseUp", Mouse(Left, 10, -90))
+                   Drag(ruler.PictureBox4, 10, -90)
                    Assert.Equal(850, ruler.Height)
                    Raise(ruler.PictureBox2, "Click")
                    Assert.Equal(New Size(850, 120), ruler.Size)

@@ -59,6 +59,13 @@ Friend Module Ui
         Return New MouseEventArgs(button, 1, x, y, 0)
     End Function
 
+    ' A left-button drag on grip, from (10, 10) to (x, y).
+    Public Sub Drag(grip As Control, x As Integer, y As Integer)
+        Raise(grip, "MouseDown", Mouse(MouseButtons.Left, 10, 10))
+        Raise(grip, "MouseMove", Mouse(MouseButtons.Left, x, y))
+        Raise(grip, "MouseUp", Mouse(MouseButtons.Left, x, y))
+    End Sub
+
     ' Once a form that find returns is open, hands it to answer; find is asked on a timer, so this
     ' works while a modal dialog runs its own loop.
     Public Sub WhenOpen(find As Func(Of Form), answer As Action(Of Form))
