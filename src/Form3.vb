@@ -173,7 +173,7 @@ Public Class Form3
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Under Mono, Load comes again each time the window is recreated (a change of ShowInTaskbar
         ' does that); the ruler is set up only the first time, as on .NET.
         If loaded Then Exit Sub
@@ -199,7 +199,7 @@ Public Class Form3
         Me.ShowInTaskbar = True
         Me.WindowState = System.Windows.Forms.FormWindowState.Minimized
     End Sub
-    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub Form3_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Only a minimized ruler keeps the taskbar entry from PictureBox3; it goes when the ruler
         ' is restored.
         If Me.WindowState <> System.Windows.Forms.FormWindowState.Minimized Then
