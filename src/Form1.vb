@@ -338,12 +338,10 @@ Public Class Form1
 
         Dim newform As Form3 '複数表示したいフォームForm3
         Dim rulerCount As String '表示番号保存　ルーラーの数をカウント
-        Dim rulerANo As Long '総ルーラー数を保存
 
         ' Both counters are text; VB turns them into numbers for the comparisons and "+ 1" sums
         ' below.
         rulerCount = TextBox4.Text
-        rulerANo = TextBox5.Text
         '表示・座標は1つずらして新しい位置にする
         newform = New Form3
         newform.Show() '実行
