@@ -3,6 +3,7 @@ Public Class Form1
     Dim ruleSize As Long '横幅【幅】拡張によるピクセル数
     Dim ruleSizeH As Long '横高さ【高さ】拡張によりピクセル数
     Dim loaded As Boolean
+    Dim minimizing As Boolean
 
     Public Sub New()
         InitializeComponent()
@@ -192,14 +193,17 @@ Public Class Form1
         ' The form is borderless and kept out of the taskbar, so the taskbar button is the only
         ' way back once it is minimized. It is turned on first: that recreates the window, which
         ' under Mono undoes a minimize made before it.
+        minimizing = True
         Me.ShowInTaskbar = True
         Me.WindowState = FormWindowState.Minimized
     End Sub
 #End Region
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' Only a minimized ruler keeps the taskbar button shown. The state is asked, not the size:
-        ' under Mono a minimized window keeps its normal size.
-        If Me.WindowState <> FormWindowState.Minimized Then
+        ' under Mono a minimized window keeps its normal size. The recreated window can be resized
+        ' before the window system has minimized it; until then the button stays.
+        If Me.WindowState = FormWindowState.Minimized Then minimizing = False
+        If Me.WindowState <> FormWindowState.Minimized AndAlso Not minimizing Then
             Me.ShowInTaskbar = False
         End If
     End Sub

@@ -3,6 +3,7 @@ Public Class Form3
     Dim ruleSize As Long
     Dim ruleSizeH As Long
     Dim loaded As Boolean
+    Dim minimizing As Boolean
 
     Public Sub New()
         InitializeComponent()
@@ -196,13 +197,15 @@ Public Class Form3
     Private Sub PictureBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
         ' The taskbar entry comes first: turning it on recreates the window, which under Mono
         ' undoes a minimize made before it.
+        minimizing = True
         Me.ShowInTaskbar = True
         Me.WindowState = System.Windows.Forms.FormWindowState.Minimized
     End Sub
     Private Sub Form3_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Only a minimized ruler keeps the taskbar entry from PictureBox3; it goes when the ruler
-        ' is restored.
-        If Me.WindowState <> System.Windows.Forms.FormWindowState.Minimized Then
+        ' is restored. A Resize that comes before the window system has minimized it keeps it.
+        If Me.WindowState = System.Windows.Forms.FormWindowState.Minimized Then minimizing = False
+        If Me.WindowState <> System.Windows.Forms.FormWindowState.Minimized AndAlso Not minimizing Then
             Me.ShowInTaskbar = False
         End If
 

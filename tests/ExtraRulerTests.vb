@@ -104,6 +104,8 @@ Public Class ExtraRulerTests
                    Assert.Equal(New Size(1260, 50), extra.PictureBox1.Image.Size)
 
                    Raise(extra.PictureBox3, "Click")
+                   ' A Resize can come before the window system has minimized the ruler.
+                   Raise(extra, "Resize")
                    Settle(Function() extra.WindowState = FormWindowState.Minimized)
                    Assert.Equal(FormWindowState.Minimized, extra.WindowState)
                    Assert.True(extra.ShowInTaskbar)

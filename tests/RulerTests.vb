@@ -69,6 +69,8 @@ Public Class RulerTests
                    ruler.Show()
                    Raise(ruler.PictureBox2, "Click")
                    Raise(ruler.PictureBox3, "Click")
+                   ' A Resize can come before the window system has minimized the ruler.
+                   Raise(ruler, "Resize")
                    Settle(Function() ruler.WindowState = FormWindowState.Minimized)
                    Assert.Equal(FormWindowState.Minimized, ruler.WindowState)
                    Assert.True(ruler.ShowInTaskbar)
