@@ -202,8 +202,9 @@ Public Class Form1
         ' Only a minimized ruler keeps the taskbar button shown. The state is asked, not the size:
         ' under Mono a minimized window keeps its normal size. The recreated window can be resized
         ' before the window system has minimized it; until then the button stays.
-        If Me.WindowState = FormWindowState.Minimized Then minimizing = False
-        If Me.WindowState <> FormWindowState.Minimized AndAlso Not minimizing Then
+        If Me.WindowState = FormWindowState.Minimized Then
+            minimizing = False
+        ElseIf Not minimizing Then
             Me.ShowInTaskbar = False
         End If
     End Sub

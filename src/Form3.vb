@@ -204,8 +204,9 @@ Public Class Form3
     Private Sub Form3_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Only a minimized ruler keeps the taskbar entry from PictureBox3; it goes when the ruler
         ' is restored. A Resize that comes before the window system has minimized it keeps it.
-        If Me.WindowState = System.Windows.Forms.FormWindowState.Minimized Then minimizing = False
-        If Me.WindowState <> System.Windows.Forms.FormWindowState.Minimized AndAlso Not minimizing Then
+        If Me.WindowState = System.Windows.Forms.FormWindowState.Minimized Then
+            minimizing = False
+        ElseIf Not minimizing Then
             Me.ShowInTaskbar = False
         End If
 
